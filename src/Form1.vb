@@ -54,9 +54,9 @@ Public Class Form1
             For i = 0 To table.Rows.Count - 1
                 ' Reading stops at the first empty cell in column 0. Entries after that keep their
                 ' zero default.
-                If IsDBNull(table(i)(0)) Then Exit For
-                pointElms(i).x = CDbl(table(i)(0))
-                pointElms(i).y = CDbl(table(i)(1))
+                If IsDBNull(table.Rows(i)(0)) Then Exit For
+                pointElms(i).x = CDbl(table.Rows(i)(0))
+                pointElms(i).y = CDbl(table.Rows(i)(1))
                 ' Lets the window process messages while rows are copied.
                 System.Windows.Forms.Application.DoEvents()
             Next i
