@@ -386,11 +386,11 @@ Public Class Form1
         Variables.mSourceY(4) = 252.3108
         Variables.mSourceY(5) = 354.87386
         Variables.mSourceY(6) = 409.26337
-        Variables.mSourceX(7) = 331.56408
-        Variables.mSourceX(8) = 207.24521
-        Variables.mSourceX(9) = 93.80424
-        Variables.mSourceX(10) = 42.5227
-        Variables.mSourceX(11) = 33.19879
+        Variables.mSourceY(7) = 331.56408
+        Variables.mSourceY(8) = 207.24521
+        Variables.mSourceY(9) = 93.80424
+        Variables.mSourceY(10) = 42.5227
+        Variables.mSourceY(11) = 33.19879
         ReDim Variables.mCoef(11)
         Variables.mCoef(0) = 0
         Variables.mCoef(1) = 0

@@ -87,6 +87,7 @@ Public Class Processor
 
         mSourceX = xValue
         mSourceY = yValue
+        Array.Resize(mCoef, 0)
         Me.LeftBoundary = LeftBoundary
         Me.RightBoundary = RightBoundary
 
