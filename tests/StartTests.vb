@@ -1,24 +1,19 @@
 Public Class StartTests
 
     ''' <summary>
-    ''' Loads the first window with the given stored trial value, answering its windows; returns
-    ''' what they showed and the value stored afterwards. The user's own value is put back. It runs
-    ''' on a thread of its own, since Application.Exit leaves a quit message on the thread's queue.
+    ''' Runs the first window as the program does, with the given stored trial value, answering its
+    ''' windows and closing it once shown; returns what they showed and the value stored afterwards.
+    ''' The user's own value is put back.
     ''' </summary>
     Private Shared Function Start(ByVal stored As String, ByRef seen As List(Of String)) As String
         Dim saved As String = GetSetting(regName, "editReg", "ID", "")
         Try
             SaveSetting(regName, "editReg", "ID", stored)
-            Dim shown As List(Of String) = Nothing
-            Dim ui As New Threading.Thread(Sub()
-                                               Using answer As New DialogAnswerer(), fm As New frmRight
-                                                   fm.Show()
-                                                   shown = answer.Seen
-                                               End Using
-                                           End Sub)
-            ui.Start()
-            ui.Join()
-            seen = shown
+            Using answer As New DialogAnswerer(), fm As New frmRight
+                AddHandler fm.Shown, Sub() fm.Close()
+                Application.Run(fm)
+                seen = answer.Seen
+            End Using
             Return GetSetting(regName, "editReg", "ID", "")
         Finally
             SaveSetting(regName, "editReg", "ID", saved)
@@ -39,6 +34,17 @@ Public Class StartTests
         Assert.Equal(2, seen.Count)
         Assert.StartsWith("試用確認|試用回数が規定を超えました", seen(0))
         Assert.StartsWith("登録されますか？|", seen(1))
+    End Sub
+
+    <Fact>
+    Public Sub TheMainWindowOpensEachDrawingAndTheVersionWithoutTheCheck()
+        Using answer As New DialogAnswerer(), fm As New frmMain
+            fm.Show()
+            fm.Button1.PerformClick()
+            fm.Button2.PerformClick()
+            fm.Button3.PerformClick()
+            Assert.Equal({"円柱斜めカット|Form1", "メガフォン|Form2", "frmRight|frmRight"}, answer.Seen)
+        End Using
     End Sub
 
 End Class
