@@ -264,9 +264,8 @@ Public Class Form1
         aryWork.Add("すべてのファイル/*")
         fOps = New fileOperate
         dispFName = savefileName(aryWork, fOps.IndexFld(3))
-        ' This runs before the cancel check, so a cancelled dialog stores an empty string.
-        SaveSetting(Variables.regName, "file1", "column", dispFName)
         If dispFName = "" Then Exit Sub
+        SaveSetting(Variables.regName, "file1", "column", dispFName)
 
         dxfG = New dxfOperate
         ' Arcs and lines are written between writeHeader and writeFooter, always to the same file
@@ -456,8 +455,8 @@ Public Class Form1
         aryWork.Add("すべてのファイル/*")
         fOps = New fileOperate
         dispFName = savefileName(aryWork, fOps.IndexFld(3))
-        SaveSetting(Variables.regName, "file1", "column", dispFName)
         If dispFName = "" Then Exit Sub
+        SaveSetting(Variables.regName, "file1", "column", dispFName)
         TextBox1.Text = dispFName
     End Sub
     ''' <summary>

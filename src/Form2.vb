@@ -35,10 +35,10 @@ Public Class Form2
         x1.Add("すべてのファイル/*")
         Dim fo As fileOperate = New fileOperate
         Dim kkk As String = savefileName(x1, fo.IndexFld(3))
-        Call SaveSetting(regName, "file1", "column", kkk)
         If kkk = "" Then
             Exit Sub
         End If
+        Call SaveSetting(regName, "file1", "column", kkk)
 
         ' By similar triangles, dl is the slant distance from the apex to the small end. Example:
         ' d2=200, d1=100, length=300 gives dl=300 and dr=600.

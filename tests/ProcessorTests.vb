@@ -24,4 +24,12 @@ Public Class ProcessorTests
         Assert.Equal(4.5, p.Execute(1.5), 9)
     End Sub
 
+    <Fact>
+    Public Sub SplineSampleGivesTheProcessorItsPoints()
+        ' Form1's hidden スプライン button loads twelve points and zero coefficients, so between
+        ' points 7 and 8 the processor draws the straight line joining them.
+        GetType(Form1).GetMethod("Button5_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(New Form1, {Nothing, EventArgs.Empty})
+        Assert.Equal((331.56408 + 207.24521) / 2, New Processor().Execute((369.84864 + 414.91423) / 2), 9)
+    End Sub
+
 End Class
