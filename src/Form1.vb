@@ -283,14 +283,14 @@ Public Class Form1
             arcCollection(cntArc) = calc.cir_3point(pointElms(j).x, pointElms(j).y, pointElms(j + 1).x, pointElms(j + 1).y, pointElms(j + 2).x, pointElms(j + 2).y)
             ' DXF ARC angles are in degrees, so the radian start and end angles are converted
             ' here.
-            dxfG.writeArc("1", "CONTINUOS", 1, arcCollection(cntArc).cx, arcCollection(cntArc).cy, arcCollection(cntArc).ra, arcCollection(cntArc).sa * 180 / pi, arcCollection(cntArc).ea * 180 / pi, dispFName)
+            dxfG.writeArc("1", "CONTINUOUS", 1, arcCollection(cntArc).cx, arcCollection(cntArc).cy, arcCollection(cntArc).ra, arcCollection(cntArc).sa * 180 / pi, arcCollection(cntArc).ea * 180 / pi, dispFName)
         Next
         'Tx(Tx)の角度における線分を書く
-        dxfG.writeLine("1", "CONTINUOS", 1, 0, 0, 0, Tx, dispFName)
+        dxfG.writeLine("1", "CONTINUOUS", 1, 0, 0, 0, Tx, dispFName)
         'Tx(Tc*pi)の角度における線分を書く
-        dxfG.writeLine("1", "CONTINUOS", 1, cirL, 0, cirL, Tx, dispFName)
+        dxfG.writeLine("1", "CONTINUOUS", 1, cirL, 0, cirL, Tx, dispFName)
         'Tx(Tc * pi)の角度における線分を書く
-        dxfG.writeLine("1", "CONTINUOS", 1, 0, 0, cirL, 0, dispFName)
+        dxfG.writeLine("1", "CONTINUOUS", 1, 0, 0, cirL, 0, dispFName)
         dxfG.writeFooter(dispFName)
 
     End Sub

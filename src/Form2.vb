@@ -79,12 +79,12 @@ Public Class Form2
         p = New dxfOperate
         Call p.writeHeader(kkk)
         ' Arc angles are given in degrees, counterclockwise from sita to angleEd.
-        Call p.writeArc("1", "CONTINUOS", 1, 0, 0, dr, sita * 180 / pi, angleEd * 180 / pi, kkk)
-        Call p.writeArc("1", "CONTINUOS", 1, 0, 0, dl, sita * 180 / pi, angleEd * 180 / pi, kkk)
+        Call p.writeArc("1", "CONTINUOUS", 1, 0, 0, dr, sita * 180 / pi, angleEd * 180 / pi, kkk)
+        Call p.writeArc("1", "CONTINUOUS", 1, 0, 0, dl, sita * 180 / pi, angleEd * 180 / pi, kkk)
 
 
-        Call p.writeLine("1", "CONTINUOS", 1, p2x, p2y, p4x, p4y, kkk)
-        Call p.writeLine("1", "CONTINUOS", 1, p1x, p1y, p3x, p3y, kkk)
+        Call p.writeLine("1", "CONTINUOUS", 1, p2x, p2y, p4x, p4y, kkk)
+        Call p.writeLine("1", "CONTINUOUS", 1, p1x, p1y, p3x, p3y, kkk)
 
         Call p.writeFooter(kkk)
 
