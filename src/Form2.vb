@@ -1,6 +1,6 @@
 Public Class Form2
 
-    Dim pi As Double = 3.141592653589793
+    Dim pi As Double = Math.PI
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
