@@ -30,15 +30,15 @@ Public Class Form2
             Exit Sub
         End If
 
-        Dim x1 As ArrayList = New ArrayList
-        x1.Add("CADファイル/dxf")
-        x1.Add("すべてのファイル/*")
+        Dim aryWork As ArrayList = New ArrayList
+        aryWork.Add("CADファイル/dxf")
+        aryWork.Add("すべてのファイル/*")
         Dim fo As fileOperate = New fileOperate
-        Dim kkk As String = savefileName(x1, fo.IndexFld(3))
-        If kkk = "" Then
+        Dim dispFName As String = savefileName(aryWork, fo.IndexFld(3))
+        If dispFName = "" Then
             Exit Sub
         End If
-        Call SaveSetting(regName, "file1", "column", kkk)
+        Call SaveSetting(regName, "file1", "column", dispFName)
 
         ' By similar triangles, dl is the slant distance from the apex to the small end. Example:
         ' d2=200, d1=100, length=300 gives dl=300 and dr=600.
@@ -75,18 +75,18 @@ Public Class Form2
         Dim angleEd As Double = pi / 2 + anglePai / 2
 
 
-        Dim p As dxfOperate
-        p = New dxfOperate
-        Call p.writeHeader(kkk)
+        Dim dxfG As dxfOperate
+        dxfG = New dxfOperate
+        Call dxfG.writeHeader(dispFName)
         ' Arc angles are given in degrees, counterclockwise from sita to angleEd.
-        Call p.writeArc("1", "CONTINUOUS", 1, 0, 0, dr, sita * 180 / pi, angleEd * 180 / pi, kkk)
-        Call p.writeArc("1", "CONTINUOUS", 1, 0, 0, dl, sita * 180 / pi, angleEd * 180 / pi, kkk)
+        Call dxfG.writeArc("1", "CONTINUOUS", 1, 0, 0, dr, sita * 180 / pi, angleEd * 180 / pi, dispFName)
+        Call dxfG.writeArc("1", "CONTINUOUS", 1, 0, 0, dl, sita * 180 / pi, angleEd * 180 / pi, dispFName)
 
 
-        Call p.writeLine("1", "CONTINUOUS", 1, p2x, p2y, p4x, p4y, kkk)
-        Call p.writeLine("1", "CONTINUOUS", 1, p1x, p1y, p3x, p3y, kkk)
+        Call dxfG.writeLine("1", "CONTINUOUS", 1, p2x, p2y, p4x, p4y, dispFName)
+        Call dxfG.writeLine("1", "CONTINUOUS", 1, p1x, p1y, p3x, p3y, dispFName)
 
-        Call p.writeFooter(kkk)
+        Call dxfG.writeFooter(dispFName)
 
     End Sub
 
