@@ -99,7 +99,6 @@ Public Class Form2
 
         For cnt As Int16 = 1 To fileKind.Count - 1
             k0 = fileKind.Item(cnt)
-            k = Nothing
             k = k0.Split("/")
 
             kind = kind & "|" & k(0) & " (*." & k(1) & ")|*." & k(1)
