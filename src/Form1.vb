@@ -155,11 +155,11 @@ Public Class Form1
                 'two points are cross
                 Dim s1Ang As Double
                 Dim s2Ang As Double
-                Dim ang As New arcCalc
+                Dim calc As New arcCalc
                 ' Angles of the two crossings seen from the circle centre, in degrees, so they can
                 ' be compared with s and e.
-                s1Ang = ang.getvecAngle(cx, r, s1, sauxY1) * 180 / pi
-                s2Ang = ang.getvecAngle(cx, r, s2, sauxY2) * 180 / pi
+                s1Ang = calc.getvecAngle(cx, r, s1, sauxY1) * 180 / pi
+                s2Ang = calc.getvecAngle(cx, r, s2, sauxY2) * 180 / pi
                 '二つの交点が交線と切断の片方に一つずつ交わる値となった時
                 If s1Ang >= s And s1Ang <= e And s2Ang >= s And s2Ang <= e Then
                     sx1 = 0
@@ -193,7 +193,7 @@ Public Class Form1
         Dim lastLineX As Double
         Dim cirL As Double
         Dim xWLen As Double
-        Dim rad56Intv As Double
+        Dim radIntv As Double
         Dim arcCollection() As arcData
         Dim aryWork As System.Collections.ArrayList
         Dim i, j As Integer
@@ -204,7 +204,7 @@ Public Class Form1
         Dim fOps As fileOperate
         ' Point count is divisions + 1, so the last point sits at x = cirL and closes the full
         ' turn.
-        Dim fDfild As Integer = iDevideQty + 1
+        Dim iPointQty As Integer = iDevideQty + 1
         Dim cntArc As Integer
         Dim Tx As Double
         Dim Ty As Double
@@ -236,26 +236,26 @@ Public Class Form1
         cLA1 = dCal1 * pi    '対角線とsx0座標とは為した角度
 
         ' Angle step around the cylinder. With 56 divisions it is 2π/56 ≈ 0.1122 rad.
-        rad56Intv = pi * 2 / iDevideQty
+        radIntv = pi * 2 / iDevideQty
         cirL = tc * pi
         ' Example: diameter 100 with 56 divisions gives 314.159 / 56 ≈ 5.610 per step.
         xWLen = cirL / iDevideQty   '円周の分割長
         Dim k As Integer
         Dim pWidth As Double
         ' Replaces any points loaded by Button1.
-        ReDim pointElms(fDfild - 1)
+        ReDim pointElms(iPointQty - 1)
         'x座標が同じのを引き伸ばせば作図出来るため
         'リスト長が4個で同じ座標のを作ればいい
         '1,2,3があればいい　長さがそれぞれ同じ所、そしてX座標を送ってやればいい
         ' i を x 座標とする ―――――x=0,1, 1, 2,2,3,3,4,4,…………………
         '      　　　   y座標         の場合に行う
         'x=0 の時 0の場合 iが2の倍数の時に Ty + TX * cos(k)があればいい
-        For k = 0 To fDfild - 1
+        For k = 0 To iPointQty - 1
             ' x runs from 0 to cirL in equal steps of the circumference.
             pointElms(k).x = xWLen * k
             ' Cut height goes from Tx at angle 0 to Ty at angle π, then back to Tx at 2π. Example:
             ' Tx=100, Ty=60 gives 100 at k=0, 80 at a quarter turn and 60 at a half turn.
-            pointElms(k).y = (Tx + Ty + (Tx - Ty) * Math.Cos(rad56Intv * k)) / 2
+            pointElms(k).y = (Tx + Ty + (Tx - Ty) * Math.Cos(radIntv * k)) / 2
             System.Windows.Forms.Application.DoEvents()
         Next k
 
@@ -271,14 +271,14 @@ Public Class Form1
         ' Arcs and lines are written between writeHeader and writeFooter, always to the same file
         ' name.
         dxfG.writeHeader(dispFName)
-        ' fDfild - 3 equals divisions - 2, which is even, so the division is exact. There is one
+        ' iPointQty - 3 equals divisions - 2, which is even, so the division is exact. There is one
         ' arc per two steps: 56 divisions give 28 arcs, indexes 0 to 27.
-        ReDim arcCollection((fDfild - 3) / 2)
+        ReDim arcCollection((iPointQty - 3) / 2)
         cntArc = -1
         calc = New arcCalc
         ' Each arc passes through points j, j+1 and j+2. Neighbouring arcs share their end point,
         ' so the outline has no gaps.
-        For j = 0 To fDfild - 3 Step 2
+        For j = 0 To iPointQty - 3 Step 2
             cntArc += 1
             arcCollection(cntArc) = calc.cir_3point(pointElms(j).x, pointElms(j).y, pointElms(j + 1).x, pointElms(j + 1).y, pointElms(j + 2).x, pointElms(j + 2).y)
             ' DXF ARC angles are in degrees, so the radian start and end angles are converted
