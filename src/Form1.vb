@@ -182,7 +182,6 @@ Public Class Form1
         End If
     End Function
     Private Function getrootDrive() As String
-        Dim filePath = Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location)
         Return Path.GetPathRoot(Assembly.GetExecutingAssembly().Location) & "データベース\"
     End Function
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
@@ -190,14 +189,13 @@ Public Class Form1
         ' default index 3 picks "28", which gives 56.
         Dim iDevideQty As Integer = CInt(ComboBox1.Text) * 2
 
-        Dim lastLineX As Double
         Dim cirL As Double
         Dim xWLen As Double
         Dim radIntv As Double
         Dim arcCollection() As arcData
         Dim aryWork As System.Collections.ArrayList
-        Dim i, j As Integer
-        Dim ta, tb, tc As Double
+        Dim j As Integer
+        Dim tc As Double
         Dim dispFName As String
         Dim calc As arcCalc
         Dim dxfG As dxfOperate
@@ -241,7 +239,6 @@ Public Class Form1
         ' Example: diameter 100 with 56 divisions gives 314.159 / 56 ≈ 5.610 per step.
         xWLen = cirL / iDevideQty   '円周の分割長
         Dim k As Integer
-        Dim pWidth As Double
         ' Replaces any points loaded by Button1.
         ReDim pointElms(iPointQty - 1)
         'x座標が同じのを引き伸ばせば作図出来るため
@@ -363,7 +360,6 @@ Public Class Form1
     End Function
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
-        Dim citys As String() = {"カンボジア", "ミャンマー", "ラオス", "ブルネイ", "パラオ"}
         ReDim Variables.mSourceX(11)
         Variables.mSourceX(0) = 0
         Variables.mSourceX(1) = 85.46922
