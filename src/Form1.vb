@@ -307,7 +307,7 @@ Public Class Form1
 
         Next i
         ' turnAng is taken in degrees.
-        turnAng = CDbl(turnAng) * pi / 180
+        turnAng = turnAng * pi / 180
         Dim c As Double
         Dim GC As Double
         Dim R As Double
